@@ -107,6 +107,8 @@ Public Class ImageViewer
                 callb = Nothing
             Catch
             End Try
+        Else
+            picCurrentImage.Image = Nothing
         End If
 
         ' A next picture exists only when an index follows the current one. With 5 files, position
