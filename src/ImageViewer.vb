@@ -79,6 +79,7 @@ Public Class ImageViewer
 
                 picPreviousImage.Image = mPreviousImage
 
+                previousImageBmp.Dispose()
                 previousImageBmp = Nothing
                 callb = Nothing
                 mPreviousImage = Nothing
@@ -102,6 +103,7 @@ Public Class ImageViewer
 
                 picCurrentImage.Image = mCurrentImage
 
+                currentImageBmp.Dispose()
                 currentImageBmp = Nothing
                 mCurrentImage = Nothing
                 callb = Nothing
@@ -127,6 +129,7 @@ Public Class ImageViewer
 
                 picNextImage.Image = mNextImage
 
+                nextImageBmp.Dispose()
                 nextImageBmp = Nothing
                 callb = Nothing
                 mNextImage = Nothing
