@@ -108,6 +108,7 @@ Public Class ImageViewer
                 mCurrentImage = Nothing
                 callb = Nothing
             Catch
+                picCurrentImage.Image = Nothing
             End Try
         Else
             picCurrentImage.Image = Nothing
@@ -134,6 +135,7 @@ Public Class ImageViewer
                 callb = Nothing
                 mNextImage = Nothing
             Catch
+                picNextImage.Image = Nothing
             End Try
         Else
             picNextImage.Image = Nothing
