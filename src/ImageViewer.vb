@@ -16,14 +16,14 @@ Public Class ImageViewer
     End Sub
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        Dim folderDownloadDialogResult As DialogResult
+        Dim folderBrowserDialogResult As DialogResult
 
         folderBrowserDialog1.Description = "Select the image directory."
         folderBrowserDialog1.ShowNewFolderButton = False
 
-        folderDownloadDialogResult = folderBrowserDialog1.ShowDialog()
+        folderBrowserDialogResult = folderBrowserDialog1.ShowDialog()
 
-        If folderDownloadDialogResult = DialogResult.OK Then
+        If folderBrowserDialogResult = DialogResult.OK Then
 
             mFolder = folderBrowserDialog1.SelectedPath
 
