@@ -75,7 +75,7 @@ Public Class ImageViewer
                 Dim previousImageBmp As Bitmap = New Bitmap(mImageList(mImagePosition - 1).ToString)
 
                 ' Create the new image.
-                mPreviousImage = previousImageBmp.GetThumbnailImage(160, 100, callb, New IntPtr)
+                mPreviousImage = previousImageBmp.GetThumbnailImage(160, 100, callb, IntPtr.Zero)
 
                 picPreviousImage.Image = mPreviousImage
 
@@ -99,7 +99,7 @@ Public Class ImageViewer
                 Dim currentImageBmp As Bitmap = New Bitmap(mImageList(mImagePosition).ToString)
 
                 ' Create the new image.
-                mCurrentImage = currentImageBmp.GetThumbnailImage(320, 200, callb, New IntPtr)
+                mCurrentImage = currentImageBmp.GetThumbnailImage(320, 200, callb, IntPtr.Zero)
 
                 picCurrentImage.Image = mCurrentImage
 
@@ -126,7 +126,7 @@ Public Class ImageViewer
                 Dim nextImageBmp As Bitmap = New Bitmap(mImageList(mImagePosition + 1).ToString)
 
                 ' Create the new image.
-                mNextImage = nextImageBmp.GetThumbnailImage(160, 100, callb, New IntPtr)
+                mNextImage = nextImageBmp.GetThumbnailImage(160, 100, callb, IntPtr.Zero)
 
                 picNextImage.Image = mNextImage
 
